@@ -1,0 +1,26 @@
+Imports CustomExceptionHandler
+
+Namespace My
+    Partial Friend Class MyApplication
+        ''' <summary>
+        ''' The application framework raises this for exceptions nothing else caught;
+        ''' e.ExitApplication decides whether the tool then closes.
+        ''' </summary>
+        Private Sub MyApplication_UnhandledException(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
+            Dim handler As CustomExceptionHandler.UserExceptionForm = New UserExceptionForm("An unexpected error has occurred. You should be able to ignore this message.", e.Exception)
+            System.Diagnostics.Debugger.Launch()
+
+            'Based on button clicked update the e properties
+            Select Case handler.ShowDialog()
+
+                Case DialogResult.Cancel
+                    e.ExitApplication = True
+
+                ' Only Ignore keeps the tool running.
+                Case DialogResult.Ignore
+                    e.ExitApplication = False
+
+            End Select
+        End Sub
+    End Class
+End Namespace
