@@ -22,11 +22,9 @@ Friend Module StartupModule
     ' Index 0 holds the program path, so an upper bound of 0 means no arguments. A
     ' network-deployed copy always opens the window, even with arguments.
     If networkDeployed OrElse arguments.GetUpperBound(0) <= 0 Then
-      Dim splash As System.Threading.Thread
-      ' The splash runs on its own thread so the main form can load while the splash is showing.
-      splash = New Threading.Thread(AddressOf ShowSplash)
-      splash.Start()
-      MainForm.ShowDialog()
+      ' The application framework shows the splash, then MainForm, hands unhandled exceptions to
+      ' MyApplication_UnhandledException and saves My.Settings on exit.
+      My.Application.Run(arguments)
     Else
       ExecuteCommandLineBuild()
     End If
@@ -249,7 +247,7 @@ Friend Module StartupModule
     End Property
 
     Public Sub New(ByVal buildForm As IProject, ByVal ui As UILevel)
-      m_buildForm = Form1
+      m_buildForm = MainForm
       AddHandler m_buildForm.BuildMessage, AddressOf HandleBuildMessage
       m_uilevel = ui
       ' The leading blank line separates runs, because SaveLog appends to an existing file.
