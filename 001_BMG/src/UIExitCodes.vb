@@ -199,19 +199,19 @@ Public Class UIExitCodes
             index = GridView1.Rows.Add()
             row = GridView1.Rows.Item(index)
 
-            If Not ele.Attributes.Item(CodeAttribute) Is Nothing Then
-                row.Cells(CodeAttribute).Value = ele.Attributes.Item(CodeAttribute).Value
+            If Not ele.Attributes(CodeAttribute) Is Nothing Then
+                row.Cells(CodeAttribute).Value = ele.Attributes(CodeAttribute).Value
             End If
 
-            If Not ele.Attributes.Item(ResultAttribute) Is Nothing Then
-                row.Cells(ResultAttribute).Value = ele.Attributes.Item(ResultAttribute).Value
+            If Not ele.Attributes(ResultAttribute) Is Nothing Then
+                row.Cells(ResultAttribute).Value = ele.Attributes(ResultAttribute).Value
             End If
 
-            If Not ele.Attributes.Item(MessageAttribute) Is Nothing Then
+            If Not ele.Attributes(MessageAttribute) Is Nothing Then
                 If IsFailureResult(row.Cells(ResultAttribute)) Then
-                    row.Cells(MessageAttribute).Value = ele.Attributes.Item(MessageAttribute).Value
+                    row.Cells(MessageAttribute).Value = ele.Attributes(MessageAttribute).Value
                 Else
-                    row.Cells(MessageAttribute).Tag = ele.Attributes.Item(MessageAttribute).Value
+                    row.Cells(MessageAttribute).Tag = ele.Attributes(MessageAttribute).Value
                 End If
             End If
         Next
@@ -224,7 +224,7 @@ Public Class UIExitCodes
             Me.DefaultExitCodesCheckbox.Checked = True
             Me.ResultCombo.Text = defaultExitCodeEle.Attributes(ResultAttribute).Value
             Me.FormatMessageCheckbox.Checked = CBool(defaultExitCodeEle.Attributes(FormatAttribute).Value)
-            Me.Message.Text = defaultExitCodeEle.Attributes.Item(MessageAttribute).Value
+            Me.Message.Text = defaultExitCodeEle.Attributes(MessageAttribute).Value
         Else
             Me.DefaultExitCodesCheckbox.Checked = False
         End If

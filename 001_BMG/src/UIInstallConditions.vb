@@ -151,7 +151,7 @@ Public Class UIInstallConditions
                     End If
                 Next
                 If selectedSchedule Is Nothing Then
-                    Throw New Exception("Schedule Object was not found in the Manfest Root Product Schedules")
+                    Throw New Exception("Schedule Object was not found in the Manfest Root Product Schedules: " & scheduleString)
                 Else
                     newChild.Schedule = selectedSchedule
                 End If

@@ -85,6 +85,17 @@ Public Class UIInstallFile
         m_Dirty = False
     End Sub
 
+    ''' <summary>
+    ''' Shows each tab once, so the panels on tabs not yet opened run their Load and start with
+    ''' their defaults, such as the default exit code's result and message.
+    ''' </summary>
+    Private Sub UIInstallFile_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        For Each page As TabPage In TabControl1.TabPages
+            TabControl1.SelectedTab = page
+        Next
+        TabControl1.SelectedIndex = 0
+    End Sub
+
     Private Sub BrowseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowseButton.Click
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             FilePathTextbox.Text = OpenFileDialog1.FileName

@@ -8,13 +8,20 @@ Namespace My
         ''' </summary>
         Private Sub MyApplication_UnhandledException(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
             Dim handler As CustomExceptionHandler.UserExceptionForm = New UserExceptionForm("An unexpected error has occurred. You should be able to ignore this message.", e.Exception)
-            System.Diagnostics.Debugger.Launch()
+            Try
+                System.Diagnostics.Debugger.Launch()
+            Catch ex As NotImplementedException
+                ' Mono has no debugger to launch; the dialog shows all the same.
+            End Try
 
             'Based on button clicked update the e properties
             Select Case handler.ShowDialog()
 
                 Case DialogResult.Cancel
                     e.ExitApplication = True
+                    ' Under Mono the framework's exit, made from inside a dialog's message loop,
+                    ' closes every form but leaves the main loop waiting, so the tool ends here.
+                    End
 
                 ' Only Ignore keeps the tool running.
                 Case DialogResult.Ignore
