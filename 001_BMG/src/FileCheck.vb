@@ -146,9 +146,9 @@ Public Class FileCheck
             End Select
         Else
 
-            ' This layout requires StartInSpecialFolder, parsed by CBool from "True" or "False".
-            ' It is the layout SaveToFile writes.
-            SpecialFolderCheckbox.Checked = CBool(nodeToLoadFrom.Attributes(StartInSpecialFolderAttribute).Value)
+            ' This is the layout SaveToFile writes. It writes StartInSpecialFolder ("True") only
+            ' when the box is ticked, so a missing attribute means unticked.
+            SpecialFolderCheckbox.Checked = nodeToLoadFrom.Attributes(StartInSpecialFolderAttribute) IsNot Nothing AndAlso CBool(nodeToLoadFrom.Attributes(StartInSpecialFolderAttribute).Value)
 
             If SpecialFolderCheckbox.Checked Then
                 SpecialFolderCombo.Text = nodeToLoadFrom.Attributes(SpecialFolderAttribute).Value

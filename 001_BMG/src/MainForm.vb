@@ -95,7 +95,7 @@ Public Class MainForm
         FillRecentFiles()
     End Sub
 
-    Private Sub SaveProject(ByVal projectFile As FileInfo)
+    Friend Sub SaveProject(ByVal projectFile As FileInfo)
         Dim document As New XmlDocument
         Dim root As XmlElement = document.CreateElement(SaveFileElementName)
         document.AppendChild(root)

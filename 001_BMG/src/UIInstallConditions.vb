@@ -300,8 +300,9 @@ Public Class UIInstallConditions
             If currentIndex > 0 Then
                 destRowIndex = currentIndex - 1
                 ' Cell values are swapped in place rather than moving the row objects, and each
-                ' assignment raises CellValueChanged.
-                For Each cell As DataGridViewCell In GridView1.Rows(currentIndex).Cells
+                ' assignment raises CellValueChanged. The last column goes first, so the Message and
+                ' Value cells hold their row's text before the Type and Operator changes park it.
+                For Each cell As DataGridViewCell In GridView1.Rows(currentIndex).Cells.Cast(Of DataGridViewCell).Reverse()
                     currentValue = CStr(GridView1.Rows(destRowIndex).Cells(cell.ColumnIndex).Value())
                     GridView1.Rows(destRowIndex).Cells(cell.ColumnIndex).Value = GridView1.Rows(currentIndex).Cells(cell.ColumnIndex).Value
                     GridView1.Rows(currentIndex).Cells(cell.ColumnIndex).Value = currentValue
@@ -326,7 +327,7 @@ Public Class UIInstallConditions
             ' example, 3 real rows give Count 4, and index 2 can't move down.
             If currentIndex < GridView1.Rows.Count - 2 Then
                 destRowIndex = currentIndex + 1
-                For Each cell As DataGridViewCell In GridView1.Rows(currentIndex).Cells
+                For Each cell As DataGridViewCell In GridView1.Rows(currentIndex).Cells.Cast(Of DataGridViewCell).Reverse()
                     currentValue = CStr(GridView1.Rows(destRowIndex).Cells(cell.ColumnIndex).Value())
                     GridView1.Rows(destRowIndex).Cells(cell.ColumnIndex).Value = GridView1.Rows(currentIndex).Cells(cell.ColumnIndex).Value
                     GridView1.Rows(currentIndex).Cells(cell.ColumnIndex).Value = currentValue

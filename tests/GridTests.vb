@@ -1,0 +1,84 @@
+Imports BMG
+
+''' <summary>
+''' The install-condition and exit-code grids' rules, as the install file panel hosts them.
+''' </summary>
+Public Class GridTests
+
+    Private ReadOnly m_file As UIInstallFile = InstallFile(NewProject(NewFolder()))
+
+    <Fact>
+    Public Sub ConditionRowsParkTheirMessageAndValueAndMoveUpAndDown()
+        Dim conditions As UIInstallConditions = m_file.UiInstallConditions1
+        m_file.TabControl1.SelectedTab = m_file.TabPage2
+        Dim grid As DataGridView = conditions.GridView1
+        Dim failIf As DataGridViewRow = grid.Rows(0)
+
+        failIf.Cells("Type").Value = "ByPassIf"
+        Assert.Equal("N/A - Only Valid for FailIf", failIf.Cells("Message").Value)
+        Assert.True(failIf.Cells("Message").ReadOnly)
+        failIf.Cells("Type").Value = "FailIf"
+        Assert.Equal("Setup is missing", failIf.Cells("Message").Value)
+        failIf.Cells("Operator").Value = "ValueExists"
+        Assert.Equal("N/A for ValueExists and ValueNotExists", failIf.Cells("Value").Value)
+        failIf.Cells("Operator").Value = "ValueEqualTo"
+        Assert.Equal("0", failIf.Cells("Value").Value)
+
+        AddRow(grid, "Type", "ByPassIf", "Property", "VersionNT", "Operator", "VersionLessThan", "Value", "6.0")
+        grid.ClearSelection()
+        grid.Rows(1).Selected = True
+        conditions.Button1.PerformClick()
+        Assert.Equal({"ByPassIf", "VersionNT", "N/A - Only Valid for FailIf"}, {grid.Rows(0).Cells("Type").Value, grid.Rows(0).Cells("Property").Value, grid.Rows(0).Cells("Message").Value})
+        Assert.Equal({"FailIf", "SetupFound", "Setup is missing"}, {grid.Rows(1).Cells("Type").Value, grid.Rows(1).Cells("Property").Value, grid.Rows(1).Cells("Message").Value})
+        Assert.True(grid.Rows(0).Selected)
+        conditions.Button2.PerformClick()
+        Assert.Equal("SetupFound", grid.Rows(0).Cells("Property").Value)
+        Assert.Equal("VersionNT", grid.Rows(1).Cells("Property").Value)
+    End Sub
+
+    <Fact>
+    Public Sub NonFailingExitCodeParksItsMessageThroughSaveAndLoad()
+        Dim failing As DataGridViewRow = m_file.UiExitCodes1.GridView1.Rows(1)
+        failing.Cells("Result").Value = "Success"
+        Assert.Equal("N/A - Only Valid for Failing Exit Codes", failing.Cells("Message").Value)
+
+        Dim saved As New XmlDocument
+        saved.AppendChild(saved.CreateElement("root"))
+        m_file.UiExitCodes1.SaveToFile(saved.DocumentElement)
+        Dim reloaded As New UIExitCodes
+        reloaded.LoadFromFile(saved.DocumentElement(UIExitCodes.SaveFileElementName))
+        Dim row As DataGridViewRow = reloaded.GridView1.Rows(1)
+        Assert.Equal("N/A - Only Valid for Failing Exit Codes", row.Cells("Message").Value)
+        row.Cells("Result").Value = "Fail"
+        Assert.Equal("Access denied", row.Cells("Message").Value)
+    End Sub
+
+    <Fact>
+    Public Sub ExitCodeRowsCopyAndPasteThroughTheContextMenuOnly()
+        Dim codes As UIExitCodes = m_file.UiExitCodes1
+        Dim grid As DataGridView = codes.GridView1
+        m_file.TabControl1.SelectedTab = m_file.TabPage3
+        grid.ClearSelection()
+        grid.Rows(0).Selected = True
+        grid.Rows(1).Selected = True
+        codes.CopyToolStripMenuItem.PerformClick()
+        codes.ContextMenuStrip1.Show(grid, Point.Empty)
+        Assert.True(codes.PasteToolStripMenuItem.Enabled)
+        codes.PasteToolStripMenuItem.PerformClick()
+        codes.ContextMenuStrip1.Close()
+
+        Assert.Equal(4, grid.Rows.Count - 1)
+        For i As Integer = 0 To 1
+            For Each column As String In {"ExitCode", "Result", "Message"}
+                Assert.Equal(grid.Rows(i).Cells(column).Value, grid.Rows(i + 2).Cells(column).Value)
+            Next
+        Next
+
+        m_file.UiInstallConditions1.GridView1.Rows(0).Selected = True
+        m_file.UiInstallConditions1.CopyToolStripMenuItem.PerformClick()
+        codes.ContextMenuStrip1.Show(grid, Point.Empty)
+        Assert.False(codes.PasteToolStripMenuItem.Enabled)
+        codes.ContextMenuStrip1.Close()
+    End Sub
+
+End Class
