@@ -16,12 +16,6 @@ Public Class UIInstallFile
     Public m_myTreeNode As TreeNode
     Private m_Dirty As Boolean = False
 
-    Public ReadOnly Property FilePath() As String
-        Get
-            Return FilePathTextbox.Text
-        End Get
-    End Property
-
     Public ReadOnly Property IsDirty() As Boolean
         Get
             Return m_Dirty Or UiChecks1.IsDirty Or UiInstallConditions1.isDirty Or UiExitCodes1.IsDirty
