@@ -81,4 +81,58 @@ Public Class GridTests
         codes.ContextMenuStrip1.Close()
     End Sub
 
+    ''' <summary>
+    ''' Whether the user can start typing in the cell, as a click or F2 would.
+    ''' </summary>
+    Private Shared Function BeginsEdit(ByVal cell As DataGridViewCell) As Boolean
+        cell.DataGridView.CurrentCell = cell
+        BeginsEdit = cell.DataGridView.BeginEdit(True)
+        cell.DataGridView.EndEdit()
+    End Function
+
+    ''' <summary>
+    ''' Picks a value in the new row's combo as the user does, which turns it into a row.
+    ''' </summary>
+    Private Shared Function PickInNewRow(ByVal grid As DataGridView, ByVal column As String, ByVal value As String) As DataGridViewRow
+        Dim index As Integer = grid.NewRowIndex
+        grid.CurrentCell = grid.Rows(index).Cells(column)
+        grid.BeginEdit(True)
+        CType(grid.EditingControl, ComboBox).SelectedItem = value
+        Assert.True(grid.EndEdit())
+        Return grid.Rows(index)
+    End Function
+
+    <Fact>
+    Public Sub ConditionMessageTakesTypingOnlyInFailIfRowsIncludingANewOne()
+        m_file.TabControl1.SelectedTab = m_file.TabPage2
+        Dim grid As DataGridView = m_file.UiInstallConditions1.GridView1
+        Dim row As DataGridViewRow = grid.Rows(0)
+        Assert.True(BeginsEdit(row.Cells("Message")))
+        row.Cells("Type").Value = "ByPassIf"
+        Assert.False(BeginsEdit(row.Cells("Message")))
+        row.Cells("Type").Value = "FailIf"
+        Assert.True(BeginsEdit(row.Cells("Message")))
+
+        Dim added As DataGridViewRow = PickInNewRow(grid, "Type", "FailIf")
+        Assert.Equal("FailIf", added.Cells("Type").Value)
+        grid.CurrentCell = added.Cells("Message")
+        Assert.True(grid.BeginEdit(True))
+        grid.EditingControl.Text = "Lib gone"
+        grid.EndEdit()
+        Assert.Equal("Lib gone", added.Cells("Message").Value)
+    End Sub
+
+    <Fact>
+    Public Sub ExitCodeMessageTakesTypingOnlyInFailingRowsIncludingANewOne()
+        m_file.TabControl1.SelectedTab = m_file.TabPage3
+        Dim grid As DataGridView = m_file.UiExitCodes1.GridView1
+        Dim row As DataGridViewRow = grid.Rows(1)
+        Assert.True(BeginsEdit(row.Cells("Message")))
+        row.Cells("Result").Value = "Success"
+        Assert.False(BeginsEdit(row.Cells("Message")))
+
+        Dim added As DataGridViewRow = PickInNewRow(grid, "Result", "Fail")
+        Assert.True(BeginsEdit(added.Cells("Message")))
+    End Sub
+
 End Class

@@ -263,7 +263,9 @@ Public Class UIExitCodes
             resultCell = GridView1.Rows.Item(e.RowIndex).Cells(resultColumnNum)
             messageCell = GridView1.Rows.Item(e.RowIndex).Cells(messageColumnNum)
 
-            If resultCell.Value.ToString.IndexOf("Fail") >= 0 Then
+            ' EditedFormattedValue, as Mono's grid reads a new row's cells as empty while the pick is
+            ' committed.
+            If resultCell.EditedFormattedValue.ToString.IndexOf("Fail") >= 0 Then
                 messageCell.ReadOnly = False
                 If CStr(messageCell.Value) = naMessage Then
                     If messageCell.Tag Is Nothing Then
@@ -388,8 +390,8 @@ Public Class UIExitCodes
         messageColumn.HeaderText = MessageAttribute
         messageColumn.Width = 250
         messageColumn.Name = MessageAttribute
-        ' Read-only for the whole column until a failing result unlocks a single cell.
-        messageColumn.ReadOnly = True
+        ' HandleCellChangedEvent locks the cell of each non-failing row; a read-only column would keep
+        ' every cell locked under Mono.
 
 
         ' Attached before the columns are added, so changes to any later cell value reach the

@@ -360,7 +360,9 @@ Public Class UIInstallConditions
         Dim destOperator As DataGridViewComboBoxCell = CType(Me.GridView1.Rows(e.RowIndex).Cells(IndexOfOperatorColumn), DataGridViewComboBoxCell)
 
         If e.ColumnIndex = IndexOfTypeColumn Then
-            If CStr(DestType.Value) = "FailIf" Then
+            ' Mono's grid reads a cell of the new row as empty while the pick that makes it a row is
+            ' committed; the edited value is the pick itself.
+            If CStr(DestType.EditedFormattedValue) = "FailIf" Then
                 DestMessage.ReadOnly = False
                 If CStr(DestMessage.Value) = naMessage Then
                     If DestMessage.Tag Is Nothing Then
@@ -482,9 +484,8 @@ Public Class UIInstallConditions
 
         MessageColumn.HeaderText = MessageAttribute
         MessageColumn.Name = MessageAttribute
-        ' Messages apply only to FailIf, so the column starts read-only and HandleCellChangedEvent
-        ' unlocks it per row.
-        MessageColumn.ReadOnly = True
+        ' Messages apply only to FailIf: HandleCellChangedEvent locks the cell of every other row. The
+        ' column itself stays editable, as Mono's grid keeps each cell of a read-only column locked.
 
         ScheduleColumn.HeaderText = ScheduleAttribute
         ScheduleColumn.Name = ScheduleAttribute

@@ -20,7 +20,9 @@ Namespace My
                 Case DialogResult.Cancel
                     e.ExitApplication = True
                     ' Under Mono the framework's exit, made from inside a dialog's message loop,
-                    ' closes every form but leaves the main loop waiting, so the tool ends here.
+                    ' closes every form but leaves the main loop waiting, so the tool ends here,
+                    ' saving the settings (the recent files) as the framework's shutdown would.
+                    If SaveMySettingsOnExit Then My.Settings.Save()
                     End
 
                 ' Only Ignore keeps the tool running.
