@@ -263,8 +263,8 @@ Public Class UIExitCodes
             resultCell = GridView1.Rows.Item(e.RowIndex).Cells(resultColumnNum)
             messageCell = GridView1.Rows.Item(e.RowIndex).Cells(messageColumnNum)
 
-            ' EditedFormattedValue, as Mono's grid reads a new row's cells as empty while the pick is
-            ' committed.
+            ' Mono's grid reads a cell of the new row as empty while the pick that makes it a row is
+            ' committed; the edited value is the pick itself.
             If resultCell.EditedFormattedValue.ToString.IndexOf("Fail") >= 0 Then
                 messageCell.ReadOnly = False
                 If CStr(messageCell.Value) = naMessage Then
