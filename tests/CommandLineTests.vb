@@ -1,3 +1,5 @@
+Imports BMG
+
 ''' <summary>
 ''' BMG.exe /build run under mono as a user runs it, on project files written here.
 ''' </summary>
@@ -47,6 +49,13 @@ Public Class CommandLineTests
         Dim log As String = IO.File.ReadAllText(Path.Combine(m_folder.FullName, "build.log"))
         Assert.Equal(1, log.Split({warning}, StringSplitOptions.None).Length - 1)
         Assert.Equal(1, output.Split({warning}, StringSplitOptions.None).Length - 1)
+
+        ' The logger hears the project it is given, once.
+        Dim project As New MainForm
+        Dim logger As New StartupModule.Logger(project, StartupModule.UILevel.Quiet)
+        project.OpenProject(New FileInfo(Path.Combine(m_folder.FullName, "warning.xml")))
+        project.Build(False)
+        Assert.Equal(1, logger.Warnings)
     End Sub
 
     <Fact>

@@ -24,16 +24,21 @@ Public Class GridTests
         failIf.Cells("Operator").Value = "ValueEqualTo"
         Assert.Equal("0", failIf.Cells("Value").Value)
 
-        AddRow(grid, "Type", "ByPassIf", "Property", "VersionNT", "Operator", "VersionLessThan", "Value", "6.0")
+        AddRow(grid, "Message", "Too old", "Type", "ByPassIf", "Property", "VersionNT", "Operator", "VersionLessThan", "Value", "6.0")
         grid.ClearSelection()
         grid.Rows(1).Selected = True
         conditions.Button1.PerformClick()
         Assert.Equal({"ByPassIf", "VersionNT", "N/A - Only Valid for FailIf"}, {grid.Rows(0).Cells("Type").Value, grid.Rows(0).Cells("Property").Value, grid.Rows(0).Cells("Message").Value})
         Assert.Equal({"FailIf", "SetupFound", "Setup is missing"}, {grid.Rows(1).Cells("Type").Value, grid.Rows(1).Cells("Property").Value, grid.Rows(1).Cells("Message").Value})
+        grid.Rows(0).Cells("Type").Value = "FailIf"
+        Assert.Equal("Too old", grid.Rows(0).Cells("Message").Value)
+        grid.Rows(0).Cells("Type").Value = "ByPassIf"
         Assert.True(grid.Rows(0).Selected)
         conditions.Button2.PerformClick()
         Assert.Equal("SetupFound", grid.Rows(0).Cells("Property").Value)
         Assert.Equal("VersionNT", grid.Rows(1).Cells("Property").Value)
+        grid.Rows(1).Cells("Type").Value = "FailIf"
+        Assert.Equal("Too old", grid.Rows(1).Cells("Message").Value)
     End Sub
 
     <Fact>
@@ -41,6 +46,7 @@ Public Class GridTests
         Dim failing As DataGridViewRow = m_file.UiExitCodes1.GridView1.Rows(1)
         failing.Cells("Result").Value = "Success"
         Assert.Equal("N/A - Only Valid for Failing Exit Codes", failing.Cells("Message").Value)
+        m_file.UiExitCodes1.Message.Text = "Unknown code"
 
         Dim saved As New XmlDocument
         saved.AppendChild(saved.CreateElement("root"))
@@ -51,6 +57,26 @@ Public Class GridTests
         Assert.Equal("N/A - Only Valid for Failing Exit Codes", row.Cells("Message").Value)
         row.Cells("Result").Value = "Fail"
         Assert.Equal("Access denied", row.Cells("Message").Value)
+
+        ' Loaded before it is first shown, the panel keeps the saved default exit code.
+        reloaded = New UIExitCodes
+        reloaded.LoadFromFile(saved.DocumentElement(UIExitCodes.SaveFileElementName))
+        Dim host As New Form
+        host.Controls.Add(reloaded)
+        host.Show()
+        Assert.Equal("Unknown code", reloaded.Message.Text)
+        Assert.False(reloaded.IsDirty)
+    End Sub
+
+    <Fact>
+    Public Sub ConditionsFindTheirPackageWhenTheTreeIsScrolled()
+        Dim tree As TreeView = m_file.m_myTreeNode.TreeView
+        For i As Integer = 1 To 40
+            m_file.m_myTreeNode.Parent.Nodes.Add("Install File").EnsureVisible()
+        Next
+        Assert.NotSame(tree.Nodes(0), tree.TopNode)
+        m_file.UiInstallConditions1.OwnerPackage = Nothing
+        Assert.Same(tree.Nodes(0).Tag, m_file.UiInstallConditions1.OwnerPackage)
     End Sub
 
     <Fact>

@@ -86,9 +86,13 @@ Public Class ProjectTests
         condition.Cells("Schedule").Value = "Early"
         condition.Cells("Property").Value = "NobodySetsThis"
         project.Build(False)
+        condition.Cells("Property").Value = "SetupFound"
+        condition.Cells("Type").Value = Nothing
+        project.Build(False)
 
         Assert.Contains(m_messages, Function(m) m.StartsWith("BuildError") AndAlso m.Contains("Late"))
         Assert.Contains(m_messages, Function(m) m.StartsWith("BuildError") AndAlso m.Contains("NobodySetsThis"))
+        Assert.Contains(m_messages, Function(m) m.StartsWith("BuildError") AndAlso m.Contains("Type"))
         Assert.False(Directory.Exists(Path.Combine(m_folder.FullName, "out")))
     End Sub
 

@@ -32,6 +32,13 @@ Public Class StartupTests
         Assert.Equal("/tmp/bmg-out", chosen.SpecifiedBuildDirectory.FullName)
         Assert.Equal("fr", chosen.DefaultLangauge.Name)
 
+        dialog = New ProjectPropertiesForm(chosen, Nothing)
+        dialog.Show()
+        dialog.SpecifiedDirectory.Text = ""
+        dialog.OKButton.PerformClick()
+        Assert.Equal(DialogResult.OK, dialog.DialogResult)
+        Assert.Equal("/tmp/bmg-out", chosen.SpecifiedBuildDirectory.FullName)
+
         Dim untouched As New ProjectProperties
         Dim directory As DirectoryInfo = untouched.SpecifiedBuildDirectory
         dialog = New ProjectPropertiesForm(untouched, Nothing)

@@ -38,6 +38,7 @@ Public Class ProjectPropertiesForm
         If fb.ShowDialog = DialogResult.OK Then
             SpecifiedDirectory.Text = fb.SelectedPath
         End If
+        fb.Dispose()
     End Sub
 
     Private Sub CancelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelBtn.Click
@@ -57,8 +58,10 @@ Public Class ProjectPropertiesForm
             m_ProjectProperties.BuildLocation = ProjectProperties.BuildLocations.SpecifiedDir
         End If
         ' The typed directory is stored even when the packages folder is chosen, so it is kept for
-        ' later.
-        m_ProjectProperties.SpecifiedBuildDirectory = New DirectoryInfo(SpecifiedDirectory.Text)
+        ' later. An empty box keeps the directory stored before.
+        If Not String.IsNullOrEmpty(SpecifiedDirectory.Text) Then
+            m_ProjectProperties.SpecifiedBuildDirectory = New DirectoryInfo(SpecifiedDirectory.Text)
+        End If
         DialogResult = Windows.Forms.DialogResult.OK
         m_ProjectProperties.DefaultLangauge = CType(CultureCombo.SelectedItem, Globalization.CultureInfo)
     End Sub

@@ -89,7 +89,6 @@ Friend Module StartupModule
 
         m_logger = New Logger(m_ProjectForm, ui)
 
-        AddHandler m_ProjectForm.BuildMessage, AddressOf HandleBuildMessage
         m_ProjectForm.OpenProject(buildfile)
         If Not buildfile.Exists Then
           m_logger.HandleBuildMessage("Project file: " & buildfile.FullName & " was not found.", IProject.BuildErrorLevel.BuildError)
@@ -247,8 +246,8 @@ Friend Module StartupModule
     End Property
 
     Public Sub New(ByVal buildForm As IProject, ByVal ui As UILevel)
-      m_buildForm = MainForm
-      AddHandler m_buildForm.BuildMessage, AddressOf HandleBuildMessage
+      ' Assigning the WithEvents field attaches HandleBuildMessage through its Handles clause.
+      m_buildForm = buildForm
       m_uilevel = ui
       ' The leading blank line separates runs, because SaveLog appends to an existing file.
       log.AppendLine("")

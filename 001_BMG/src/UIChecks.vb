@@ -226,6 +226,8 @@ Public Class UIChecks
             For Each item As ListViewItem In ChecksList.SelectedItems
                 item.Remove()
             Next
+            ' The editor shown belonged to a removed check.
+            SplitContainer1.Panel2.Controls.Clear()
             ' Removing a check cannot be seen through the checks' own IsDirty, so it is recorded
             ' here.
             m_Dirty = True

@@ -292,6 +292,8 @@ Public Class UIExitCodes
     End Sub
 
     Private Sub UIExitCodes_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' LoadFromFile has made the columns already when a project loaded before the panel showed.
+        Dim loaded As Boolean = GridView1.ColumnCount > 0
         LoadGridView()
 
         ' Load result codes
@@ -300,9 +302,11 @@ Public Class UIExitCodes
         Next
 
         ' A new panel starts with a failing default and the standard message, so Build has valid
-        ' values even if the user changes nothing.
-        ResultCombo.Text = baseExitCode.ResultsEnumToDisplayString(baseExitCode.Results.Fail)
-        Message.Text = defaultExitCodeMessage
+        ' values even if the user changes nothing. A loaded panel keeps its own.
+        If Not loaded Then
+            ResultCombo.Text = baseExitCode.ResultsEnumToDisplayString(baseExitCode.Results.Fail)
+            Message.Text = defaultExitCodeMessage
+        End If
 
         UpdateControlEnabledStates()
 
@@ -411,11 +415,11 @@ Public Class UIExitCodes
     End Sub
 
     ''' <summary>
-    ''' Acts only when exactly one row is selected. With several rows selected, Cut copies but
-    ''' removes nothing.
+    ''' Acts only when exactly one row is selected, and not the new-entry row. With several rows
+    ''' selected, Cut copies but removes nothing.
     ''' </summary>
     Private Sub HandleDelete()
-        If GridView1.SelectedRows.Count = 1 Then
+        If GridView1.SelectedRows.Count = 1 AndAlso Not GridView1.SelectedRows(0).IsNewRow Then
             GridView1.Rows.Remove(GridView1.SelectedRows(0))
             m_Dirty = True
         End If

@@ -73,13 +73,13 @@ Public Class UIInstallConditions
     End Property
 
     ''' <summary>
-    ''' The package is the Tag of the tree's top node. If there is no owner install file, reading
-    ''' m_myTreeNode raises NullReferenceException, and PopulateScheduleCombo catches that.
+    ''' The package is the Tag of the tree's first root node. If there is no owner install file,
+    ''' reading m_myTreeNode raises NullReferenceException, and PopulateScheduleCombo catches that.
     ''' </summary>
     Friend Property OwnerPackage() As UIPackage
         Get
             If m_OwnerPackage Is Nothing Then
-                Dim tr As TreeNode = OwnerInstallFile.m_myTreeNode.TreeView.TopNode
+                Dim tr As TreeNode = OwnerInstallFile.m_myTreeNode.TreeView.Nodes(0)
                 m_OwnerPackage = DirectCast(tr.Tag, UIPackage)
             End If
             Return m_OwnerPackage
@@ -135,7 +135,7 @@ Public Class UIInstallConditions
                     End If
                 Case Else
                     Debug.Assert(False, "Invalid TypeAttribute Value")
-                    newChild = Nothing
+                    Throw New Exception("An install condition's Type must be FailIf or ByPassIf: " & CStr(row.Cells.Item(TypeAttribute).Value))
             End Select
 
             Dim scheduleString As String
@@ -293,19 +293,24 @@ Public Class UIInstallConditions
             Dim currentIndex As Integer
             Dim destRowIndex As Integer
             Dim currentValue As String
+            Dim currentTag As Object
 
             currentRow = GridView1.SelectedRows(0)
             currentIndex = currentRow.Index
             ' Row 0 has nothing above it.
             If currentIndex > 0 Then
                 destRowIndex = currentIndex - 1
-                ' Cell values are swapped in place rather than moving the row objects, and each
-                ' assignment raises CellValueChanged. The last column goes first, so the Message and
-                ' Value cells hold their row's text before the Type and Operator changes park it.
+                ' Cell values, and the Tags that hold parked text, are swapped in place rather than
+                ' moving the row objects, and each value assignment raises CellValueChanged. The last
+                ' column goes first, so the Message and Value cells hold their row's text before the
+                ' Type and Operator changes park it.
                 For Each cell As DataGridViewCell In GridView1.Rows(currentIndex).Cells.Cast(Of DataGridViewCell).Reverse()
                     currentValue = CStr(GridView1.Rows(destRowIndex).Cells(cell.ColumnIndex).Value())
                     GridView1.Rows(destRowIndex).Cells(cell.ColumnIndex).Value = GridView1.Rows(currentIndex).Cells(cell.ColumnIndex).Value
                     GridView1.Rows(currentIndex).Cells(cell.ColumnIndex).Value = currentValue
+                    currentTag = GridView1.Rows(destRowIndex).Cells(cell.ColumnIndex).Tag
+                    GridView1.Rows(destRowIndex).Cells(cell.ColumnIndex).Tag = GridView1.Rows(currentIndex).Cells(cell.ColumnIndex).Tag
+                    GridView1.Rows(currentIndex).Cells(cell.ColumnIndex).Tag = currentTag
                 Next
                 GridView1.Rows(currentIndex).Selected = False
                 GridView1.Rows(destRowIndex).Selected = True
@@ -320,6 +325,7 @@ Public Class UIInstallConditions
             Dim currentIndex As Integer
             Dim destRowIndex As Integer
             Dim currentValue As String
+            Dim currentTag As Object
 
             currentRow = GridView1.SelectedRows(0)
             currentIndex = currentRow.Index
@@ -331,6 +337,9 @@ Public Class UIInstallConditions
                     currentValue = CStr(GridView1.Rows(destRowIndex).Cells(cell.ColumnIndex).Value())
                     GridView1.Rows(destRowIndex).Cells(cell.ColumnIndex).Value = GridView1.Rows(currentIndex).Cells(cell.ColumnIndex).Value
                     GridView1.Rows(currentIndex).Cells(cell.ColumnIndex).Value = currentValue
+                    currentTag = GridView1.Rows(destRowIndex).Cells(cell.ColumnIndex).Tag
+                    GridView1.Rows(destRowIndex).Cells(cell.ColumnIndex).Tag = GridView1.Rows(currentIndex).Cells(cell.ColumnIndex).Tag
+                    GridView1.Rows(currentIndex).Cells(cell.ColumnIndex).Tag = currentTag
                 Next
                 GridView1.Rows(currentIndex).Selected = False
                 GridView1.Rows(destRowIndex).Selected = True
@@ -441,7 +450,7 @@ Public Class UIInstallConditions
 
     Private Sub HandleDelete()
         'Delete Row
-        If GridView1.SelectedRows.Count = 1 Then
+        If GridView1.SelectedRows.Count = 1 AndAlso Not GridView1.SelectedRows(0).IsNewRow Then
             GridView1.Rows.Remove(GridView1.SelectedRows(0))
             m_Dirty = True
         End If

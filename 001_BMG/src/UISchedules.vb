@@ -102,7 +102,7 @@ Public Class UISchedules
     End Sub
 
     Private Sub DeleteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
-        If GridView1.SelectedRows.Count = 1 Then
+        If GridView1.SelectedRows.Count = 1 AndAlso Not GridView1.SelectedRows(0).IsNewRow Then
             GridView1.Rows.Remove(GridView1.SelectedRows(0))
             m_Dirty = True
         End If

@@ -8,11 +8,8 @@ Namespace My
         ''' </summary>
         Private Sub MyApplication_UnhandledException(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
             Dim handler As CustomExceptionHandler.UserExceptionForm = New UserExceptionForm("An unexpected error has occurred. You should be able to ignore this message.", e.Exception)
-            Try
-                System.Diagnostics.Debugger.Launch()
-            Catch ex As NotImplementedException
-                ' Mono has no debugger to launch; the dialog shows all the same.
-            End Try
+            ' Stops only in a debugger already attached; a user's machine goes straight to the dialog.
+            If System.Diagnostics.Debugger.IsAttached Then System.Diagnostics.Debugger.Break()
 
             'Based on button clicked update the e properties
             Select Case handler.ShowDialog()
@@ -30,6 +27,7 @@ Namespace My
                     e.ExitApplication = False
 
             End Select
+            handler.Dispose()
         End Sub
     End Class
 End Namespace
