@@ -96,28 +96,28 @@ Public Class UIInstallConditions
             ' The new-row placeholder is always the last row, so leaving here skips only that row.
             If row.IsNewRow Then Exit For
 
-            Dim property_Renamed As String = CStr(row.Cells.Item(PropertyAttribute).Value)
-            Dim Operator_Renamed As InstallCondition.Comparisons = InstallCondition.ShortComparisonsStringToEnum(CStr(row.Cells.Item(OperatorAttribute).Value), False)
+            Dim propertyName As String = CStr(row.Cells.Item(PropertyAttribute).Value)
+            Dim comparison As InstallCondition.Comparisons = InstallCondition.ShortComparisonsStringToEnum(CStr(row.Cells.Item(OperatorAttribute).Value), False)
 
             Dim Prop As ValueProperty
             Dim SystemCheckProperty As SystemChecks
 
             ' A system check has no ValueProperty. Prop stays Nothing here, which selects the
             ' SystemChecks constructors below.
-            If Manifests.BuiltInProperties.IsSystemCheck(property_Renamed) Then
+            If Manifests.BuiltInProperties.IsSystemCheck(propertyName) Then
                 Prop = Nothing
-                SystemCheckProperty = Manifests.BuiltInProperties.SystemChecksStringToEnum(property_Renamed)
+                SystemCheckProperty = Manifests.BuiltInProperties.SystemChecksStringToEnum(propertyName)
             Else
-                Prop = GetMatchingProperty(property_Renamed, GetCulture(Me))
+                Prop = GetMatchingProperty(propertyName, GetCulture(Me))
             End If
 
             Dim newChild As InstallCondition
             Select Case CStr(row.Cells.Item(TypeAttribute).Value)
                 Case "ByPassIf"
                     If Prop Is Nothing Then
-                        newChild = New ByPassIf(SystemCheckProperty, Operator_Renamed, CStr(row.Cells.Item(ValueAttribute).Value))
+                        newChild = New ByPassIf(SystemCheckProperty, comparison, CStr(row.Cells.Item(ValueAttribute).Value))
                     Else
-                        newChild = New ByPassIf(Prop, Operator_Renamed, CStr(row.Cells.Item(ValueAttribute).Value))
+                        newChild = New ByPassIf(Prop, comparison, CStr(row.Cells.Item(ValueAttribute).Value))
                     End If
                 Case "FailIf"
                     Dim message As LocString
@@ -129,9 +129,9 @@ Public Class UIInstallConditions
                         message = AddLocStringToProduct(CStr(row.Cells.Item(MessageAttribute).Value), cultureForStrings, rootProduct)
                     End If
                     If Prop Is Nothing Then
-                        newChild = New FailIf(SystemCheckProperty, Operator_Renamed, CStr(row.Cells.Item(ValueAttribute).Value), message)
+                        newChild = New FailIf(SystemCheckProperty, comparison, CStr(row.Cells.Item(ValueAttribute).Value), message)
                     Else
-                        newChild = New FailIf(Prop, Operator_Renamed, CStr(row.Cells.Item(ValueAttribute).Value), message)
+                        newChild = New FailIf(Prop, comparison, CStr(row.Cells.Item(ValueAttribute).Value), message)
                     End If
                 Case Else
                     Debug.Assert(False, "Invalid TypeAttribute Value")
@@ -262,7 +262,7 @@ Public Class UIInstallConditions
                     messageString = CStr(row.Cells(MessageAttribute).Tag)
                 End If
                 atMessage = nodeToAddTo.OwnerDocument.CreateAttribute(MessageAttribute)
-                atMessage.Value = CStr(messageString)
+                atMessage.Value = messageString
                 id.Attributes.Append(atMessage)
             End If
 
