@@ -33,7 +33,7 @@ Public Class Helpers
     Public Shared Function GetCulture(ByVal ctl As Control) As CultureInfo
         Do Until ctl Is Nothing
             If TypeOf ctl Is MainForm Then
-                Return DirectCast(ctl, MainForm).ProjectProperties.DefaultLangauge
+                Return DirectCast(ctl, MainForm).ProjectProperties.DefaultLanguage
             End If
             If ctl.Parent Is Nothing AndAlso TypeOf ctl Is UIInstallFile AndAlso DirectCast(ctl, UIInstallFile).m_myTreeNode IsNot Nothing Then
                 ctl = DirectCast(ctl, UIInstallFile).m_myTreeNode.TreeView
@@ -43,7 +43,7 @@ Public Class Helpers
                 ctl = ctl.Parent
             End If
         Loop
-        Return New ProjectProperties().DefaultLangauge
+        Return New ProjectProperties().DefaultLanguage
     End Function
 
     Public Shared Sub FillLanguageCombo(ByVal combo As ComboBox, ByVal selected As CultureInfo)

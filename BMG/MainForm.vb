@@ -172,7 +172,7 @@ Public Class MainForm
         If results IsNot Nothing Then results.StartBuild()
         AddHandler BootstrapperProduct.BuildMessage, AddressOf ForwardBuildMessage
         Try
-            Dim culture As Globalization.CultureInfo = m_ProjectProperties.DefaultLangauge
+            Dim culture As Globalization.CultureInfo = m_ProjectProperties.DefaultLanguage
             Dim product As New BootstrapperProduct
             Helpers.BuiltProperties.Clear()
 

@@ -15,20 +15,20 @@ Public Class ProjectProperties
 
     Public BuildLocation As BuildLocations = BuildLocations.PackagesDir
     Public SpecifiedBuildDirectory As New DirectoryInfo(Environment.CurrentDirectory)
-    Public DefaultLangauge As CultureInfo = CultureInfo.GetCultureInfo("en")
+    Public DefaultLanguage As CultureInfo = CultureInfo.GetCultureInfo("en")
 
     Public Sub SaveToFile(ByVal nodeToAddTo As XmlElement)
         Dim element As XmlElement = nodeToAddTo.OwnerDocument.CreateElement(SaveFileElementName)
         element.SetAttribute("BuildLocation", BuildLocation.ToString())
         element.SetAttribute("SpecifiedBuildDirectory", SpecifiedBuildDirectory.FullName)
-        element.SetAttribute("DefaultLanguage", DefaultLangauge.Name)
+        element.SetAttribute("DefaultLanguage", DefaultLanguage.Name)
         nodeToAddTo.AppendChild(element)
     End Sub
 
     Public Sub LoadFromFile(ByVal nodeToLoadFrom As XmlElement)
         BuildLocation = CType([Enum].Parse(GetType(BuildLocations), nodeToLoadFrom.GetAttribute("BuildLocation")), BuildLocations)
         SpecifiedBuildDirectory = New DirectoryInfo(nodeToLoadFrom.GetAttribute("SpecifiedBuildDirectory"))
-        DefaultLangauge = CultureInfo.GetCultureInfo(nodeToLoadFrom.GetAttribute("DefaultLanguage"))
+        DefaultLanguage = CultureInfo.GetCultureInfo(nodeToLoadFrom.GetAttribute("DefaultLanguage"))
     End Sub
 
 End Class

@@ -21,7 +21,7 @@ Public Class ProjectPropertiesForm
 
         m_ProjectProperties = currentProperties
 
-        Helpers.FillLanguageCombo(CultureCombo, currentProperties.DefaultLangauge)
+        Helpers.FillLanguageCombo(CultureCombo, currentProperties.DefaultLanguage)
     End Sub
 
     Private Sub BrowseButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
@@ -63,7 +63,7 @@ Public Class ProjectPropertiesForm
             m_ProjectProperties.SpecifiedBuildDirectory = New DirectoryInfo(SpecifiedDirectory.Text)
         End If
         DialogResult = Windows.Forms.DialogResult.OK
-        m_ProjectProperties.DefaultLangauge = CType(CultureCombo.SelectedItem, Globalization.CultureInfo)
+        m_ProjectProperties.DefaultLanguage = CType(CultureCombo.SelectedItem, Globalization.CultureInfo)
     End Sub
 
     Private Sub PackagesRadio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _

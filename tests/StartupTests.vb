@@ -30,7 +30,7 @@ Public Class StartupTests
         dialog.OKButton.PerformClick()
         Assert.Equal(ProjectProperties.BuildLocations.SpecifiedDir, chosen.BuildLocation)
         Assert.Equal("/tmp/bmg-out", chosen.SpecifiedBuildDirectory.FullName)
-        Assert.Equal("fr", chosen.DefaultLangauge.Name)
+        Assert.Equal("fr", chosen.DefaultLanguage.Name)
 
         dialog = New ProjectPropertiesForm(chosen, Nothing)
         dialog.Show()
@@ -49,7 +49,7 @@ Public Class StartupTests
         dialog.CancelBtn.PerformClick()
         Assert.Equal(ProjectProperties.BuildLocations.PackagesDir, untouched.BuildLocation)
         Assert.Same(directory, untouched.SpecifiedBuildDirectory)
-        Assert.Equal("en", untouched.DefaultLangauge.Name)
+        Assert.Equal("en", untouched.DefaultLanguage.Name)
     End Sub
 
 End Class
